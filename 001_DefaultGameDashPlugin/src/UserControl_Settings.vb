@@ -1,0 +1,5 @@
+Public Class UserControl_Settings
+
+    Public _InterfaceNumber As Integer
+
+End Class
