@@ -37,16 +37,21 @@ Module Host
         Return Settings.Controls.Find(Name, True)(0)
     End Function
 
-    ''' <summary>
-    ''' Clicks a button of the settings control shown in a host window. A message box that the click
-    ''' opens is closed by a timer, as a user would close it.
-    ''' </summary>
-    Sub Click(ByVal Settings As Control, ByVal ButtonName As String)
+    ''' <summary>Shows the settings control in a host window, as the host does.</summary>
+    Sub Show(ByVal Settings As Control)
         If Settings.Parent Is Nothing Then
             Dim Window As New Form
             Window.Controls.Add(Settings)
             Window.Show()
         End If
+    End Sub
+
+    ''' <summary>
+    ''' Clicks a button of the settings control shown in a host window. A message box that the click
+    ''' opens is closed by a timer, as a user would close it.
+    ''' </summary>
+    Sub Click(ByVal Settings As Control, ByVal ButtonName As String)
+        Show(Settings)
         Dim Closer As New Timer With {.Interval = 100}
         AddHandler Closer.Tick, Sub()
                                     For Each Box As Form In Application.OpenForms
