@@ -15,6 +15,13 @@ Module Host
         Return Folder
     End Function
 
+    ''' <summary>Creates a plugin as the host does, with its interface number set.</summary>
+    Function Plugin(Of T As {GameDash_PluginAPI.IPlugin_GameDash, New})(ByVal Number As Integer) As GameDash_PluginAPI.IPlugin_GameDash
+        Dim Created As New T
+        Created.WhatInterface_GameDash = Number
+        Return Created
+    End Function
+
     Function InterfaceFolder(ByVal Number As Integer) As String
         Dim Folder As String = Path.Combine(DataHome, "GameDash", "Interface" & Number)
         Directory.CreateDirectory(Folder)

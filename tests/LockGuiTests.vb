@@ -1,14 +1,12 @@
 Public Class LockGuiTests
     <Fact>
     Public Sub LockGuiDisablesTheSettingsUntilUnLockGui()
-        Dim Plugins As GameDash_PluginAPI.IPlugin_GameDash() = {New Virtual_GameDashPlugin.GameDashPlugin, New Serial_GameDashPlugin.GameDashPlugin, New Network_GameDashPlugin.GameDashPlugin}
-        For Each Plugin In Plugins
-            Plugin.WhatInterface_GameDash = 41
-            Dim Settings As Control = Plugin.GetSettingsWindow_GameDash()
+        For Each Locked In {Plugin(Of Virtual_GameDashPlugin.GameDashPlugin)(41), Plugin(Of Serial_GameDashPlugin.GameDashPlugin)(41), Plugin(Of Network_GameDashPlugin.GameDashPlugin)(41)}
+            Dim Settings As Control = Locked.GetSettingsWindow_GameDash()
             Show(Settings)
-            Plugin.LockGui_GameDash()
+            Locked.LockGui_GameDash()
             Assert.False(Settings.Enabled)
-            Plugin.UnLockGui_GameDash()
+            Locked.UnLockGui_GameDash()
             Assert.True(Settings.Enabled)
         Next
     End Sub

@@ -5,12 +5,6 @@ Imports Network_GameDashPlugin
 Public Class NetworkPluginTests
     Private Shared ReadOnly Boxes As String() = {"txt_IPAddress1", "txt_IPAddress2", "txt_IPAddress3", "txt_IPAddress4", "txt_Port"}
 
-    Private Shared Function Plugin(ByVal Number As Integer) As GameDash_PluginAPI.IPlugin_GameDash
-        Dim Created As GameDash_PluginAPI.IPlugin_GameDash = New GameDashPlugin
-        Created.WhatInterface_GameDash = Number
-        Return Created
-    End Function
-
     Private Shared Function Saved(ByVal Port As Integer) As GameDashPlugin.InterfaceAssignments
         Return New GameDashPlugin.InterfaceAssignments With {._IPAddress1 = "127", ._IPAddress2 = "0", ._IPAddress3 = "0", ._IPAddress4 = "1", ._Port = Port.ToString()}
     End Function
@@ -24,7 +18,7 @@ Public Class NetworkPluginTests
 
     <Fact>
     Public Sub BoxesTakeDigitsWithinTheirLimits()
-        Dim Settings As Control = Plugin(31).GetSettingsWindow_GameDash()
+        Dim Settings As Control = Plugin(Of GameDashPlugin)(31).GetSettingsWindow_GameDash()
         Dim Address As TextBox = Find(Of TextBox)(Settings, "txt_IPAddress1")
         Dim Port As TextBox = Find(Of TextBox)(Settings, "txt_Port")
         Assert.False(Refused(Address, "7"c))
@@ -40,7 +34,7 @@ Public Class NetworkPluginTests
     <Fact>
     Public Sub SaveWaitsForAllFiveBoxesAndWritesTheFile()
         Dim Folder As String = InterfaceFolder(32)
-        Dim Settings As Control = Plugin(32).GetSettingsWindow_GameDash()
+        Dim Settings As Control = Plugin(Of GameDashPlugin)(32).GetSettingsWindow_GameDash()
         Dim Typed As String() = {"192", "168", "0", "20", "20777"}
         For Index As Integer = 0 To 4
             Assert.False(Find(Of Button)(Settings, "btn_Save").Enabled)
@@ -57,7 +51,7 @@ Public Class NetworkPluginTests
     Public Sub MissingOrBrokenFileClearsTheBoxes()
         Dim Cfg As String = Path.Combine(InterfaceFolder(33), "GameDash_Interface33_Network.cfg")
         SaveSettings(Cfg, Saved(20777))
-        Dim Network = Plugin(33)
+        Dim Network = Plugin(Of GameDashPlugin)(33)
         Dim Settings As Control = Network.GetSettingsWindow_GameDash()
         Assert.Equal({"127", "0", "0", "1", "20777"}, Boxes.Select(Function(Name) Find(Of TextBox)(Settings, Name).Text))
 
@@ -80,7 +74,7 @@ Public Class NetworkPluginTests
             Listener.Client.ReceiveTimeout = 2000
             Dim ListenerPort As Integer = CType(Listener.Client.LocalEndPoint, IPEndPoint).Port
             SaveSettings(Path.Combine(InterfaceFolder(34), "GameDash_Interface34_Network.cfg"), Saved(ListenerPort))
-            Dim Network = Plugin(34)
+            Dim Network = Plugin(Of GameDashPlugin)(34)
             Network.GetSettingsWindow_GameDash()
             Network.GameStart_GameDash()
             Network.SetValues_GameDash("Speed=42;")

@@ -53,16 +53,10 @@ Public Class SerialPluginTests
         Return Boxes.Select(Function(Name) Find(Of ComboBox)(Settings, Name).Text).ToArray()
     End Function
 
-    Private Shared Function Plugin(ByVal Number As Integer) As GameDash_PluginAPI.IPlugin_GameDash
-        Dim Created As GameDash_PluginAPI.IPlugin_GameDash = New GameDashPlugin
-        Created.WhatInterface_GameDash = Number
-        Return Created
-    End Function
-
     <Fact>
     Public Sub SettingsWindowListsPortsAndLoadsSavedFile()
         Dim Cfg As String = Path.Combine(InterfaceFolder(11), "GameDash_Interface11_Serial.cfg")
-        Dim Serial = Plugin(11)
+        Dim Serial = Plugin(Of GameDashPlugin)(11)
         Dim Settings As Control = Serial.GetSettingsWindow_GameDash()
         Dim Ports As ComboBox = Find(Of ComboBox)(Settings, "cb_ComPort_SER")
         Assert.Equal({"-"}.Concat(SerialPort.GetPortNames()), Ports.Items.Cast(Of String)())
@@ -86,7 +80,7 @@ Public Class SerialPluginTests
         Dim Folder As String = InterfaceFolder(12)
         File.WriteAllText(Path.Combine(Folder, "GameDash_Interface12_LastUsed.cfg"), "Serial")
         File.WriteAllText(Path.Combine(Folder, "GameDash_Interface12_Network.cfg"), "old")
-        Dim Settings As Control = Plugin(12).GetSettingsWindow_GameDash()
+        Dim Settings As Control = Plugin(Of GameDashPlugin)(12).GetSettingsWindow_GameDash()
         Dim Chosen As String() = {SerialDevice.PortName, "250000 ", "7", "Even", "2"}
         For Index As Integer = 0 To 4
             Assert.False(Find(Of Button)(Settings, "btn_Save").Enabled)
@@ -111,7 +105,7 @@ Public Class SerialPluginTests
     <Fact>
     Public Sub GameWritesEachOutputToTheSavedPortUntilItEnds()
         SaveSettings(Path.Combine(InterfaceFolder(13), "GameDash_Interface13_Serial.cfg"), Saved(SerialDevice.PortName))
-        Dim Serial = Plugin(13)
+        Dim Serial = Plugin(Of GameDashPlugin)(13)
         Serial.GetSettingsWindow_GameDash()
         Serial.GameStart_GameDash()
         Serial.SetValues_GameDash("Speed=42;")
@@ -125,7 +119,7 @@ Public Class SerialPluginTests
     <Fact>
     Public Sub GameWithAMissingPortSendsNothing()
         SaveSettings(Path.Combine(InterfaceFolder(14), "GameDash_Interface14_Serial.cfg"), Saved("/dev/ttyUSB_missing"))
-        Dim Serial = Plugin(14)
+        Dim Serial = Plugin(Of GameDashPlugin)(14)
         Serial.GetSettingsWindow_GameDash()
         Serial.GameStart_GameDash()
         Serial.SetValues_GameDash("Speed=42;")

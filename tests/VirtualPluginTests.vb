@@ -2,12 +2,6 @@ Imports Virtual_GameDashPlugin
 
 Public Class VirtualPluginTests
 
-    Private Shared Function Plugin(ByVal Number As Integer) As GameDash_PluginAPI.IPlugin_GameDash
-        Dim Created As GameDash_PluginAPI.IPlugin_GameDash = New GameDashPlugin
-        Created.WhatInterface_GameDash = Number
-        Return Created
-    End Function
-
     Private Shared Function ShowOnLaunch(ByVal Show As Boolean) As GameDashPlugin.InterfaceAssignments
         Return New GameDashPlugin.InterfaceAssignments With {._ShowOutput = Show}
     End Function
@@ -18,7 +12,7 @@ Public Class VirtualPluginTests
         Dim Cfg As String = Path.Combine(Folder, "GameDash_Interface21_Virtual.cfg")
         File.WriteAllText(Path.Combine(Folder, "GameDash_Interface21_LastUsed.cfg"), "Virtual")
         SaveSettings(Cfg, ShowOnLaunch(True))
-        Dim Virtual = Plugin(21)
+        Dim Virtual = Plugin(Of GameDashPlugin)(21)
         Dim Settings As Control = Virtual.GetSettingsWindow_GameDash()
         Dim Box As CheckBox = Find(Of CheckBox)(Settings, "chk_EnableVirtualOutput")
         Assert.True(Box.Checked)
@@ -38,7 +32,7 @@ Public Class VirtualPluginTests
 
     <Fact>
     Public Sub ButtonShowsTheWindowAgainAfterItWasClosed()
-        Dim Settings As UserControl_Settings = Plugin(22).GetSettingsWindow_GameDash()
+        Dim Settings As UserControl_Settings = Plugin(Of GameDashPlugin)(22).GetSettingsWindow_GameDash()
         Click(Settings, "btn_ShowVirtualWindow")
         Assert.True(Settings.VirtualWindow.Visible)
         Settings.VirtualWindow.Close()
@@ -51,7 +45,7 @@ Public Class VirtualPluginTests
     <Fact>
     Public Sub GameShowsEachOutputInTheWindowWhenSavedSo()
         SaveSettings(Path.Combine(InterfaceFolder(23), "GameDash_Interface23_Virtual.cfg"), ShowOnLaunch(True))
-        Dim Virtual = Plugin(23)
+        Dim Virtual = Plugin(Of GameDashPlugin)(23)
         Dim Window As Form = CType(Virtual.GetSettingsWindow_GameDash(), UserControl_Settings).VirtualWindow
         Virtual.GameStart_GameDash()
         Assert.True(Window.Visible)
@@ -70,7 +64,7 @@ Public Class VirtualPluginTests
 
     <Fact>
     Public Sub GameWithoutSavedFileLeavesTheWindowHidden()
-        Dim Virtual = Plugin(24)
+        Dim Virtual = Plugin(Of GameDashPlugin)(24)
         Dim Window As Form = CType(Virtual.GetSettingsWindow_GameDash(), UserControl_Settings).VirtualWindow
         Virtual.GameStart_GameDash()
         Assert.False(Window.Visible)
