@@ -60,7 +60,6 @@ Public Class NetworkPluginTests
         Assert.All(Boxes, Sub(Name) Assert.Equal("", Find(Of TextBox)(Settings, Name).Text))
         Assert.False(Find(Of Button)(Settings, "btn_Save").Enabled)
 
-        File.Delete(Cfg)
         SaveSettings(Cfg, Saved(20777))
         Network.GetSettingsWindow_GameDash()
         File.Delete(Cfg)

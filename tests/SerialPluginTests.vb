@@ -8,15 +8,16 @@ Imports Serial_GameDashPlugin
 Public Class SerialDevice
     Implements IDisposable
     Public Const PortName As String = "/dev/ttyUSB9"
+    Private Const OtherEndName As String = "/tmp/dash_serial_test"
     Private ReadOnly Socat As Process
-    Private ReadOnly OtherEnd As New SerialPort("/tmp/dash_serial_test")
+    Private ReadOnly OtherEnd As New SerialPort(OtherEndName)
 
     Public Sub New()
         ' Links left by an earlier run that was stopped would point at no pty.
-        File.Delete(PortName) : File.Delete("/tmp/dash_serial_test")
-        Socat = Process.Start("socat", "pty,raw,echo=0,link=" & PortName & " pty,raw,echo=0,link=/tmp/dash_serial_test")
+        File.Delete(PortName) : File.Delete(OtherEndName)
+        Socat = Process.Start("socat", "pty,raw,echo=0,link=" & PortName & " pty,raw,echo=0,link=" & OtherEndName)
         Dim Waited As Integer = 0
-        While Not File.Exists("/tmp/dash_serial_test") AndAlso Waited < 5000
+        While Not File.Exists(OtherEndName) AndAlso Waited < 5000
             Threading.Thread.Sleep(50) : Waited += 50
         End While
         OtherEnd.Open()
