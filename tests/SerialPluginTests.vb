@@ -96,11 +96,12 @@ Public Class SerialPluginTests
     End Sub
 
     <Fact>
-    Public Sub OpenPortRefusesABadRateAndAMissingPort()
+    Public Sub ComWorkerRefusesABadRateAndAMissingPort()
         Dim Worker As New ComWorker With {.PortName = SerialDevice.PortName, .BaudRate = "fast"}
         Assert.False(Worker.OpenPort())
         Worker = New ComWorker With {.PortName = "/dev/ttyUSB_missing", .BaudRate = "9600"}
         Assert.False(Worker.OpenPort())
+        Assert.False(Worker.WriteData("Speed=42;"))
     End Sub
 
     <Fact>

@@ -96,11 +96,11 @@ Public Class ComWorker
         ' Default is the system ANSI code page, so characters outside it do not reach the device
         ' unchanged.
         comPort.Encoding = System.Text.Encoding.Default
-        If comPort.IsOpen = False Then
-            comPort.Open()
-        End If
-
         Try
+            If comPort.IsOpen = False Then
+                comPort.Open()
+            End If
+
             comPort.Write(msg)
             Return True
 
