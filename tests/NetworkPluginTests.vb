@@ -24,6 +24,7 @@ Public Class NetworkPluginTests
         Assert.False(Refused(Address, "7"c))
         Assert.False(Refused(Port, ChrW(8)))
         Assert.True(Refused(Address, "a"c))
+        Assert.True(Refused(Port, ChrW(&H416)))
         Assert.True(Refused(Port, " "c))
         Address.Text = "256"
         Assert.Equal("25", Address.Text)

@@ -58,7 +58,7 @@ Public Class UserControl_Settings
             Case Else
                 ' Characters below 32, such as backspace (8), pass through so the box can still be
                 ' edited.
-                If Convert.ToByte(e.KeyChar) > Keys.Space Then   ' Ignore control keys
+                If AscW(e.KeyChar) > Keys.Space Then   ' Ignore control keys
                     e.Handled = True
                 End If
         End Select
@@ -70,7 +70,7 @@ Public Class UserControl_Settings
             Case Chr(Keys.Space)                                 ' Space not allowed
                 e.Handled = True
             Case Else
-                If Convert.ToByte(e.KeyChar) > Keys.Space Then   ' Ignore control keys
+                If AscW(e.KeyChar) > Keys.Space Then   ' Ignore control keys
                     e.Handled = True
                 End If
         End Select
@@ -82,7 +82,7 @@ Public Class UserControl_Settings
             Case Chr(Keys.Space)                                 ' Space not allowed
                 e.Handled = True
             Case Else
-                If Convert.ToByte(e.KeyChar) > Keys.Space Then   ' Ignore control keys
+                If AscW(e.KeyChar) > Keys.Space Then   ' Ignore control keys
                     e.Handled = True
                 End If
         End Select
@@ -94,7 +94,7 @@ Public Class UserControl_Settings
             Case Chr(Keys.Space)                                 ' Space not allowed
                 e.Handled = True
             Case Else
-                If Convert.ToByte(e.KeyChar) > Keys.Space Then   ' Ignore control keys
+                If AscW(e.KeyChar) > Keys.Space Then   ' Ignore control keys
                     e.Handled = True
                 End If
         End Select
@@ -159,7 +159,7 @@ Public Class UserControl_Settings
             Case Chr(Keys.Space)                                 ' Space not allowed
                 e.Handled = True
             Case Else
-                If Convert.ToByte(e.KeyChar) > Keys.Space Then   ' Ignore control keys
+                If AscW(e.KeyChar) > Keys.Space Then   ' Ignore control keys
                     e.Handled = True
                 End If
         End Select
