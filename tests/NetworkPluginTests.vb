@@ -34,7 +34,6 @@ Public Class NetworkPluginTests
 
     <Fact>
     Public Sub SaveWaitsForAllFiveBoxesAndWritesTheFile()
-        Dim Folder As String = InterfaceFolder(32)
         Dim Settings As Control = Plugin(Of GameDashPlugin)(32).GetSettingsWindow_GameDash()
         Dim Typed As String() = {"192", "168", "0", "20", "20777"}
         For Index As Integer = 0 To 4
@@ -44,7 +43,7 @@ Public Class NetworkPluginTests
         Assert.True(Find(Of Button)(Settings, "btn_Save").Enabled)
 
         Click(Settings, "btn_Save")
-        Dim Written = LoadSettings(Of GameDashPlugin.InterfaceAssignments)(Path.Combine(Folder, "GameDash_Interface32_Network.cfg"))
+        Dim Written = LoadSettings(Of GameDashPlugin.InterfaceAssignments)(Path.Combine(InterfaceFolder(32), "GameDash_Interface32_Network.cfg"))
         Assert.Equal(Typed, {Written._IPAddress1, Written._IPAddress2, Written._IPAddress3, Written._IPAddress4, Written._Port})
     End Sub
 

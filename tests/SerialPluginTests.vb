@@ -93,6 +93,14 @@ Public Class SerialPluginTests
         Dim Written = LoadSettings(Of GameDashPlugin.InterfaceAssignments)(Path.Combine(Folder, "GameDash_Interface12_Serial.cfg"))
         Assert.Equal(Chosen, {Written._ComPort, Written._BitsPerSec, Written._DataBits, Written._ParityBits, Written._StopBits})
         Assert.Equal({"GameDash_Interface12_LastUsed.cfg", "GameDash_Interface12_Serial.cfg"}, Directory.GetFiles(Folder).Select(Function(F) Path.GetFileName(F)).OrderBy(Function(F) F))
+
+        ' On first use the interface has no folder yet.
+        Settings = Plugin(Of GameDashPlugin)(15).GetSettingsWindow_GameDash()
+        For Index As Integer = 0 To 4
+            Find(Of ComboBox)(Settings, Boxes(Index)).SelectedItem = Chosen(Index)
+        Next
+        Click(Settings, "btn_Save")
+        Assert.True(File.Exists(Path.Combine(InterfaceFolder(15), "GameDash_Interface15_Serial.cfg")))
     End Sub
 
     <Fact>

@@ -28,6 +28,12 @@ Public Class VirtualPluginTests
         File.WriteAllText(Cfg, "<InterfaceAssignments><_ShowOutput>maybe")
         Virtual.GetSettingsWindow_GameDash()
         Assert.False(Box.Checked)
+
+        ' On first use the interface has no folder yet.
+        Settings = Plugin(Of GameDashPlugin)(25).GetSettingsWindow_GameDash()
+        Find(Of CheckBox)(Settings, "chk_EnableVirtualOutput").Checked = True
+        Click(Settings, "btn_Save")
+        Assert.True(File.Exists(Path.Combine(InterfaceFolder(25), "GameDash_Interface25_Virtual.cfg")))
     End Sub
 
     <Fact>

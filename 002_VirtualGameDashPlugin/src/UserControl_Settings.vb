@@ -67,6 +67,7 @@ Public Class UserControl_Settings
                 End If
             Next
         End If
+        Directory.CreateDirectory(DirectoryName)
         Save_InterfaceAssignments(_SavePath & "Interface" & _InterfaceNumber & "\" & "GameDash_Interface" & _InterfaceNumber & "_" & "Virtual".Replace(" ", "") & ".cfg")
         ' Reads the file back so _InterfaceSettings holds exactly what is on disk.
         Dim _Reader As New IO.StreamReader(_SavePath & "Interface" & _InterfaceNumber & "\" & "GameDash_Interface" & _InterfaceNumber & "_" & "Virtual".Replace(" ", "") & ".cfg")

@@ -111,6 +111,7 @@ Public Class UserControl_Settings
                 End If
             Next
         End If
+        Directory.CreateDirectory(_SavePath & "Interface" & _InterfaceNumber)
 
         'save the file to the apropriate location
         Save_InterfaceAssignments(_SavePath & "Interface" & _InterfaceNumber & "\GameDash_Interface" & _InterfaceNumber & "_" & "Serial".Replace(" ", "") & ".cfg")

@@ -206,6 +206,7 @@ Public Class UserControl_Settings
                 End If
             Next
         End If
+        Directory.CreateDirectory(InterdaceDir)
 
         ' For interface 2 the path is ...\GameDash\Interface2\GameDash_Interface2_Network.cfg.
         Save_InterfaceAssignments(_SavePath & "Interface" & _InterfaceNumber & "\" & "GameDash_" & "Interface" & _InterfaceNumber & "_" & "Network".Replace(" ", "") & ".cfg")                      'Save Interface Settings
