@@ -1,7 +1,7 @@
 Imports System.Xml.Serialization
 
 ''' <summary>
-''' Plays the host's part for the tests: a settings folder of their own, as the host creates it, and
+''' Plays the host's part for the tests: a settings folder of their own, and
 ''' the clicks that a user makes on a plugin's settings control.
 ''' </summary>
 Module Host

@@ -9,8 +9,6 @@ Module GameDashHost
         Dim Plugin As IPlugin_GameDash = Activator.CreateInstance(PluginType)
         Dim Number As Integer = If(Args.Length > 1, CInt(Args(1)), 1)
         Plugin.WhatInterface_GameDash = Number
-        ' The plugins save into this folder and never create it.
-        IO.Directory.CreateDirectory(IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData), "GameDash", "Interface" & Number))
 
         Dim Window As New Form With {.Text = Plugin.InterfaceName_GameDash & " by " & Plugin.PluginAuthorsName_GameDash, .AutoSize = True, .BackColor = Drawing.Color.DimGray}
         Dim Panel As New FlowLayoutPanel With {.FlowDirection = FlowDirection.TopDown, .AutoSize = True}
