@@ -209,10 +209,10 @@ Public Class UserControl_Settings
         Directory.CreateDirectory(InterdaceDir)
 
         ' For interface 2 the path is ...\GameDash\Interface2\GameDash_Interface2_Network.cfg.
-        Save_InterfaceAssignments(_SavePath & "Interface" & _InterfaceNumber & "\" & "GameDash_" & "Interface" & _InterfaceNumber & "_" & "Network".Replace(" ", "") & ".cfg")                      'Save Interface Settings
+        Save_InterfaceAssignments(_SavePath & "Interface" & _InterfaceNumber & "\" & "GameDash_" & "Interface" & _InterfaceNumber & "_" & GameDashPlugin._InterfaceName.Replace(" ", "") & ".cfg")                      'Save Interface Settings
 
         ' Reads back the file just written, so _InterfaceSettings holds what was saved to disk.
-        Dim sr As New IO.StreamReader(_SavePath & "Interface" & _InterfaceNumber & "\" & "GameDash_" & "Interface" & _InterfaceNumber & "_" & "Network".Replace(" ", "") & ".cfg")
+        Dim sr As New IO.StreamReader(_SavePath & "Interface" & _InterfaceNumber & "\" & "GameDash_" & "Interface" & _InterfaceNumber & "_" & GameDashPlugin._InterfaceName.Replace(" ", "") & ".cfg")
         filecontents = sr.ReadToEnd
         sr.Close()
 

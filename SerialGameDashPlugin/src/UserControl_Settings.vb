@@ -114,10 +114,10 @@ Public Class UserControl_Settings
         Directory.CreateDirectory(_SavePath & "Interface" & _InterfaceNumber)
 
         'save the file to the apropriate location
-        Save_InterfaceAssignments(_SavePath & "Interface" & _InterfaceNumber & "\GameDash_Interface" & _InterfaceNumber & "_" & "Serial".Replace(" ", "") & ".cfg")
+        Save_InterfaceAssignments(_SavePath & "Interface" & _InterfaceNumber & "\GameDash_Interface" & _InterfaceNumber & "_" & _InterfaceName.Replace(" ", "") & ".cfg")
 
         'reload Interface assignments from disk
-        Dim SR As StreamReader = New StreamReader(_SavePath & "Interface" & _InterfaceNumber & "\GameDash_Interface" & _InterfaceNumber & "_" & "Serial".Replace(" ", "") & ".cfg")
+        Dim SR As StreamReader = New StreamReader(_SavePath & "Interface" & _InterfaceNumber & "\GameDash_Interface" & _InterfaceNumber & "_" & _InterfaceName.Replace(" ", "") & ".cfg")
         Dim Output As String = SR.ReadToEnd
         SR.Close()
 

@@ -68,9 +68,9 @@ Public Class UserControl_Settings
             Next
         End If
         Directory.CreateDirectory(DirectoryName)
-        Save_InterfaceAssignments(_SavePath & "Interface" & _InterfaceNumber & "\" & "GameDash_Interface" & _InterfaceNumber & "_" & "Virtual".Replace(" ", "") & ".cfg")
+        Save_InterfaceAssignments(_SavePath & "Interface" & _InterfaceNumber & "\" & "GameDash_Interface" & _InterfaceNumber & "_" & GameDashPlugin._InterfaceName.Replace(" ", "") & ".cfg")
         ' Reads the file back so _InterfaceSettings holds exactly what is on disk.
-        Dim _Reader As New IO.StreamReader(_SavePath & "Interface" & _InterfaceNumber & "\" & "GameDash_Interface" & _InterfaceNumber & "_" & "Virtual".Replace(" ", "") & ".cfg")
+        Dim _Reader As New IO.StreamReader(_SavePath & "Interface" & _InterfaceNumber & "\" & "GameDash_Interface" & _InterfaceNumber & "_" & GameDashPlugin._InterfaceName.Replace(" ", "") & ".cfg")
         Dim _Data As String = _Reader.ReadToEnd
         _Reader.Close()
         _InterfaceSettings = DeSerializeInterfaceAssignments(_Data)
