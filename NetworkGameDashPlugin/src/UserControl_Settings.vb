@@ -181,7 +181,7 @@ Public Class UserControl_Settings
 
         LoadStrutureFromForm()
         ' Append mode relies on the Save click deleting the old Network file first; otherwise a
-        ' second XML document would follow the first and the read-back at 365 would fail.
+        ' second XML document would follow the first and the read-back in the Save click would fail.
         Dim sw As New StreamWriter(FileName, True)
         sw.WriteLine(SerializeInterfaceAssignments)
         sw.Close()
@@ -196,17 +196,17 @@ Public Class UserControl_Settings
 
         Dim filecontents As String                                       'File Input contents
 
-        Dim InterdaceDir As String = _SavePath & "Interface" & _InterfaceNumber
-        If Directory.Exists(InterdaceDir) Then
+        Dim InterfaceDir As String = _SavePath & "Interface" & _InterfaceNumber
+        If Directory.Exists(InterfaceDir) Then
             ' Clears every file in this interface folder except the LastUsed file, so the Network
             ' file is always written from empty.
-            For Each fi As String In Directory.GetFiles(InterdaceDir)
+            For Each fi As String In Directory.GetFiles(InterfaceDir)
                 If Not Path.GetFileName(fi) = "GameDash_" & "Interface" & _InterfaceNumber & "_LastUsed.cfg" Then
                     File.Delete(fi)
                 End If
             Next
         End If
-        Directory.CreateDirectory(InterdaceDir)
+        Directory.CreateDirectory(InterfaceDir)
 
         ' For interface 2 the path is ...\GameDash\Interface2\GameDash_Interface2_Network.cfg.
         Save_InterfaceAssignments(_SavePath & "Interface" & _InterfaceNumber & "\" & "GameDash_" & "Interface" & _InterfaceNumber & "_" & GameDashPlugin._InterfaceName.Replace(" ", "") & ".cfg")                      'Save Interface Settings
