@@ -40,7 +40,7 @@ Public Class SerialPluginTests
     Implements IClassFixture(Of SerialDevice)
 
     Private ReadOnly Device As SerialDevice
-    Private Shared ReadOnly Boxes As String() = {"cb_ComPort_SER", "cb_BPS_SER", "cb_DateBits_SER", "cb_Parity_SER", "cb_StopBits_SER"}
+    Private Shared ReadOnly Boxes As String() = {"cb_ComPort_SER", "cb_BPS_SER", "cb_DataBits_SER", "cb_Parity_SER", "cb_StopBits_SER"}
 
     Public Sub New(ByVal Device As SerialDevice)
         Me.Device = Device

@@ -30,7 +30,7 @@ Partial Class UserControl_Settings
         Me.Label16 = New System.Windows.Forms.Label()
         Me.cb_StopBits_SER = New System.Windows.Forms.ComboBox()
         Me.cb_Parity_SER = New System.Windows.Forms.ComboBox()
-        Me.cb_DateBits_SER = New System.Windows.Forms.ComboBox()
+        Me.cb_DataBits_SER = New System.Windows.Forms.ComboBox()
         Me.cb_BPS_SER = New System.Windows.Forms.ComboBox()
         Me.cb_ComPort_SER = New System.Windows.Forms.ComboBox()
         Me.btn_Save = New System.Windows.Forms.Button()
@@ -48,7 +48,7 @@ Partial Class UserControl_Settings
         Me.grb_NETOutput1.Controls.Add(Me.Label16)
         Me.grb_NETOutput1.Controls.Add(Me.cb_StopBits_SER)
         Me.grb_NETOutput1.Controls.Add(Me.cb_Parity_SER)
-        Me.grb_NETOutput1.Controls.Add(Me.cb_DateBits_SER)
+        Me.grb_NETOutput1.Controls.Add(Me.cb_DataBits_SER)
         Me.grb_NETOutput1.Controls.Add(Me.cb_BPS_SER)
         Me.grb_NETOutput1.Controls.Add(Me.cb_ComPort_SER)
         Me.grb_NETOutput1.Controls.Add(Me.btn_Save)
@@ -138,19 +138,19 @@ Partial Class UserControl_Settings
         Me.cb_Parity_SER.TabIndex = 299
         Me.cb_Parity_SER.TabStop = False
         '
-        'cb_DateBits_SER
+        'cb_DataBits_SER
         '
-        Me.cb_DateBits_SER.AutoCompleteCustomSource.AddRange(New String() {"4", "5", "6", "7", "8"})
-        Me.cb_DateBits_SER.BackColor = System.Drawing.SystemColors.Window
-        Me.cb_DateBits_SER.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
-        Me.cb_DateBits_SER.FormattingEnabled = True
-        Me.cb_DateBits_SER.Items.AddRange(New Object() {"-", "7", "8"})
-        Me.cb_DateBits_SER.Location = New System.Drawing.Point(266, 42)
-        Me.cb_DateBits_SER.MaxDropDownItems = 25
-        Me.cb_DateBits_SER.Name = "cb_DateBits_SER"
-        Me.cb_DateBits_SER.Size = New System.Drawing.Size(51, 21)
-        Me.cb_DateBits_SER.TabIndex = 298
-        Me.cb_DateBits_SER.TabStop = False
+        Me.cb_DataBits_SER.AutoCompleteCustomSource.AddRange(New String() {"4", "5", "6", "7", "8"})
+        Me.cb_DataBits_SER.BackColor = System.Drawing.SystemColors.Window
+        Me.cb_DataBits_SER.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.cb_DataBits_SER.FormattingEnabled = True
+        Me.cb_DataBits_SER.Items.AddRange(New Object() {"-", "7", "8"})
+        Me.cb_DataBits_SER.Location = New System.Drawing.Point(266, 42)
+        Me.cb_DataBits_SER.MaxDropDownItems = 25
+        Me.cb_DataBits_SER.Name = "cb_DataBits_SER"
+        Me.cb_DataBits_SER.Size = New System.Drawing.Size(51, 21)
+        Me.cb_DataBits_SER.TabIndex = 298
+        Me.cb_DataBits_SER.TabStop = False
         '
         'cb_BPS_SER
         '
@@ -212,7 +212,7 @@ Partial Class UserControl_Settings
     Friend WithEvents Label16 As System.Windows.Forms.Label
     Friend WithEvents cb_StopBits_SER As System.Windows.Forms.ComboBox
     Friend WithEvents cb_Parity_SER As System.Windows.Forms.ComboBox
-    Friend WithEvents cb_DateBits_SER As System.Windows.Forms.ComboBox
+    Friend WithEvents cb_DataBits_SER As System.Windows.Forms.ComboBox
     Friend WithEvents cb_BPS_SER As System.Windows.Forms.ComboBox
     Friend WithEvents cb_ComPort_SER As System.Windows.Forms.ComboBox
 

@@ -19,7 +19,7 @@ Public Class UserControl_Settings
         ' carry a trailing space and must stay identical to the designer items.
         cb_ComPort_SER.SelectedItem = _InterfaceSettings._ComPort
         cb_BPS_SER.SelectedItem = _InterfaceSettings._BitsPerSec
-        cb_DateBits_SER.SelectedItem = _InterfaceSettings._DataBits
+        cb_DataBits_SER.SelectedItem = _InterfaceSettings._DataBits
         cb_Parity_SER.SelectedItem = _InterfaceSettings._ParityBits
         cb_StopBits_SER.SelectedItem = _InterfaceSettings._StopBits
 
@@ -31,7 +31,7 @@ Public Class UserControl_Settings
         ' With DropDownList style, Text is the selected item, and "-" means nothing was chosen.
         _InterfaceSettings._ComPort = cb_ComPort_SER.Text
         _InterfaceSettings._BitsPerSec = cb_BPS_SER.Text
-        _InterfaceSettings._DataBits = cb_DateBits_SER.Text
+        _InterfaceSettings._DataBits = cb_DataBits_SER.Text
         _InterfaceSettings._ParityBits = cb_Parity_SER.Text
         _InterfaceSettings._StopBits = cb_StopBits_SER.Text
 
@@ -42,7 +42,7 @@ Public Class UserControl_Settings
         ' Each change raises SelectedIndexChanged, which rechecks the Save button.
         cb_ComPort_SER.SelectedItem = "-"
         cb_BPS_SER.SelectedItem = "-"
-        cb_DateBits_SER.SelectedItem = "-"
+        cb_DataBits_SER.SelectedItem = "-"
         cb_Parity_SER.SelectedItem = "-"
         cb_StopBits_SER.SelectedItem = "-"
     End Sub
@@ -52,7 +52,7 @@ Public Class UserControl_Settings
         Try
             ' "-" is the first item in every list. Save stays disabled until all five differ from
             ' it.
-            If cb_ComPort_SER.Text <> "-" And cb_BPS_SER.Text <> "-" And cb_DateBits_SER.Text <> "-" And cb_Parity_SER.Text <> "-" And cb_StopBits_SER.Text <> "-" Then
+            If cb_ComPort_SER.Text <> "-" And cb_BPS_SER.Text <> "-" And cb_DataBits_SER.Text <> "-" And cb_Parity_SER.Text <> "-" And cb_StopBits_SER.Text <> "-" Then
                 btn_Save.Enabled = True
             Else
                 btn_Save.Enabled = False
@@ -71,7 +71,7 @@ Public Class UserControl_Settings
         CheckSaveButton()
     End Sub
 
-    Private Sub cb_DateBits_SER_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cb_DateBits_SER.SelectedIndexChanged
+    Private Sub cb_DataBits_SER_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cb_DataBits_SER.SelectedIndexChanged
         CheckSaveButton()
     End Sub
 
